@@ -1,0 +1,70 @@
+Public Class DownloadFileLogic
+    Private ReadOnly appKey As String
+    Private ReadOnly checkList As New List(Of DownloadFileCheckResultDto)
+
+    Public Sub New(appKey As String, checkList As List(Of DownloadFileCheckResultDto))
+        Me.appKey = appKey
+        Me.checkList = checkList
+    End Sub
+
+    Public Function FileDownload(index As Integer) As DownloadFileCheckResultDto
+        If checkList.Count - 1 < index Then
+            Return Nothing
+        End If
+
+        Dim dto As DownloadFileCheckResultDto = checkList(index)
+        dto = Execute(dto)
+
+        Return dto
+    End Function
+
+    Public Function FileDownload() As List(Of DownloadFileCheckResultDto)
+        For Each dto As DownloadFileCheckResultDto In checkList
+            dto = Execute(dto)
+        Next
+
+        Return checkList
+    End Function
+
+    Private Function Execute(dto As DownloadFileCheckResultDto) As DownloadFileCheckResultDto
+        Try
+            Select Case dto.executeType
+                Case ExecuteType.Ignore
+                    dto.result = True
+                Case ExecuteType.Skip
+                    dto.result = True
+                Case ExecuteType.Delete
+                    System.IO.File.Delete(dto.localFilePath)
+                    Dim directorPath As String = System.IO.Path.GetDirectoryName(dto.localFilePath)
+                    If System.IO.Directory.GetFiles(directorPath).Count = 0 AndAlso System.IO.Directory.GetDirectories(directorPath).Count = 0 Then
+                        System.IO.Directory.Delete(directorPath)
+                    End If
+                    dto.result = True
+                Case ExecuteType.Replace
+                    System.IO.File.Delete(dto.localFilePath)
+                    DownloadFile(dto)
+                    dto.result = True
+                Case ExecuteType.Download
+                    Dim dirPath As String = System.IO.Path.GetDirectoryName(dto.localFilePath)
+                    If Not System.IO.Directory.Exists(dirPath) Then
+                        System.IO.Directory.CreateDirectory(dirPath)
+                    End If
+                    DownloadFile(dto)
+                    dto.result = True
+            End Select
+        Catch ex As Exception
+            dto.errorMsg = ex.Message
+        End Try
+
+        Return dto
+    End Function
+
+
+    Private Sub DownloadFile(dto As DownloadFileCheckResultDto)
+        Dim originalFilePath As String = dto.originalFilePath.Replace("\", "|").Replace(".", ";")
+        Dim downloadRequest As New WebRequestFileDownloadLogic(appKey, originalFilePath)
+        Dim buf() As Byte = downloadRequest.Main
+        System.IO.File.WriteAllBytes(dto.localFilePath, buf)
+    End Sub
+
+End Class

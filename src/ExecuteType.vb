@@ -1,0 +1,10 @@
+''' <summary>
+''' Ignore comes first, so it is the default value zero.
+''' </summary>
+Public Enum ExecuteType
+    Ignore
+    Skip
+    Download
+    Replace
+    Delete
+End Enum
