@@ -36,6 +36,7 @@ Public Class FrmMain
         Dim sw As New Stopwatch
         sw.Start()
         Dim cp = New CommandParams
+        AppliConfig.param = cp
         Dim logic = New ServiceAuthLogic()
         logic.Execute()
         Me.txtAuthKey.Text = logic.AuthKey
