@@ -15,9 +15,11 @@ Public Class CommandParams
     End Sub
 
     Private Function GetValue(name As String) As String
-        Dim value As String = ""
-        values.TryGetValue(name, value)
-        Return value
+        Dim value As String = Nothing
+        If values.TryGetValue(name, value) Then
+            Return value
+        End If
+        Return ""
     End Function
 
     Public Function GetApiHost() As String
