@@ -28,9 +28,7 @@ Public Class LauncherTests
     <Fact>
     Public Sub UpdateDownloadsReplacesDeletesAndIgnoresBeforeTheStart()
         Using f As New ServerFixture()
-            File.WriteAllText(f.Install & "a.txt", "old a")
-            File.WriteAllText(f.Install & "gone.txt", "gone")
-            File.WriteAllText(f.Install & "settings.ini", "mine")
+            f.MakeOutOfDate()
             Using frm As New frmProgress
                 Assert.True(frm.ExistsFileDiff())
                 Assert.False(frm.ExistsError())

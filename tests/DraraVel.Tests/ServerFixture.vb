@@ -54,6 +54,16 @@ Public Class ServerFixture
     End Property
 
     ''' <summary>
+    ''' An install folder with a changed a.txt, a gone.txt the server doesn't list, a settings.ini
+    ''' of its own (ignored) and no sub\b.txt.
+    ''' </summary>
+    Public Sub MakeOutOfDate()
+        File.WriteAllText(Install & "a.txt", "old a")
+        File.WriteAllText(Install & "gone.txt", "gone")
+        File.WriteAllText(Install & "settings.ini", "mine")
+    End Sub
+
+    ''' <summary>
     ''' The arguments app.sh recorded, waiting for it a while; Nothing when it never ran.
     ''' </summary>
     Public Function WaitForAppArgs() As String

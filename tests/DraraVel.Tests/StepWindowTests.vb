@@ -61,9 +61,7 @@ Public Class StepWindowTests
     <Fact>
     Public Sub Step5CarriesOutTheCheckListThenShowsItWhenNothingIsLeft()
         Using f As New ServerFixture()
-            File.WriteAllText(f.Install & "a.txt", "old a")
-            File.WriteAllText(f.Install & "gone.txt", "gone")
-            File.WriteAllText(f.Install & "settings.ini", "mine")
+            f.MakeOutOfDate()
             Using frm = ShowAndClick(0, 1, 2, 3, 4, 5)
                 Assert.Equal({"Delete　.\gone.txt　True　", "Download　.\sub\b.txt　True　", "Ignore　.\settings.ini　True　", "Replace　.\a.txt　True　"},
                              frm.txtExecuteResult.Lines.OrderBy(Function(l) l))
