@@ -29,7 +29,7 @@ Public Class AppliConfig
     Public Shared Function GetApiConf() As String
         Dim value As String = param.GetApiConf()
         If value = "" Then
-            value = My.Settings.ServiceName
+            value = My.Settings.ApiConf
         End If
         Return value
     End Function

@@ -41,7 +41,6 @@ Public Class DownloadFileLogic
                     End If
                     dto.result = True
                 Case ExecuteType.Replace
-                    System.IO.File.Delete(dto.localFilePath)
                     DownloadFile(dto)
                     dto.result = True
                 Case ExecuteType.Download
@@ -64,7 +63,10 @@ Public Class DownloadFileLogic
         Dim originalFilePath As String = dto.originalFilePath.Replace("\", "|").Replace(".", ";")
         Dim downloadRequest As New WebRequestFileDownloadLogic(appKey, originalFilePath)
         Dim buf() As Byte = downloadRequest.Main
-        System.IO.File.WriteAllBytes(dto.localFilePath, buf)
+        ' Written beside the local file first, so that a failed write leaves the old copy in place.
+        System.IO.File.WriteAllBytes(dto.localFilePath & ".new", buf)
+        System.IO.File.Delete(dto.localFilePath)
+        System.IO.File.Move(dto.localFilePath & ".new", dto.localFilePath)
     End Sub
 
 End Class

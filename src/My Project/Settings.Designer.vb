@@ -32,6 +32,16 @@ Namespace My
             End Set
         End Property
 
+        <Global.System.Configuration.UserScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("api")>
+        Public Property ApiConf() As String
+            Get
+                Return CType(Me("ApiConf"), String)
+            End Get
+            Set
+                Me("ApiConf") = Value
+            End Set
+        End Property
+
         <Global.System.Configuration.UserScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("http")>
         Public Property ApiUrlScheme() As String
             Get

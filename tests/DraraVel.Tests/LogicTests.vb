@@ -58,7 +58,7 @@ Public Class LogicTests
 
         Assert.Equal(ServerFixture.Settings.HostName, AppliConfig.GetHostName())
         Assert.Equal("drara/v1", AppliConfig.GetApiServiceName())
-        Assert.Equal("drara|v1", AppliConfig.GetApiConf())
+        Assert.Equal(ServerFixture.Settings.ApiConf, AppliConfig.GetApiConf())
         Assert.Equal("http", AppliConfig.GetApiUrlScheme())
         Assert.Equal("", AppliConfig.GetExecuteArgs())
     End Sub
