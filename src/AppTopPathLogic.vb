@@ -10,8 +10,8 @@ Public Class AppTopPathLogic
     End Sub
 
     Public Function Execute() As Boolean
-        Dim apiConfig As New WebRequestAppTopPathLogic(AuthKey)
-        Dim res As String = apiConfig.Main()
+        Dim apiTopPath As New WebRequestAppTopPathLogic(AuthKey)
+        Dim res As String = apiTopPath.Main()
 
         Dim jsonDeserializer As New JsonDeserializeAppTopPath(res)
         Dim resTopPath As String = jsonDeserializer.Main()

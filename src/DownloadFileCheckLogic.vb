@@ -4,8 +4,8 @@ Public Class DownloadFileCheckLogic
     Private ignorePathList As New List(Of String)
     Private localPathList As New List(Of LocalPathDto)
 
-    Public Sub New(TopPath As String, originalFilePathDto As OriginalPathListDto, ignorePathList As List(Of String), localPathList As List(Of LocalPathDto))
-        topDirPath = TopPath
+    Public Sub New(topPath As String, originalFilePathDto As OriginalPathListDto, ignorePathList As List(Of String), localPathList As List(Of LocalPathDto))
+        topDirPath = topPath
         Me.originalFilePathDto = originalFilePathDto
         Me.ignorePathList = ignorePathList
         Me.localPathList = localPathList

@@ -35,9 +35,9 @@ Public Class DownloadFileLogic
                     dto.result = True
                 Case ExecuteType.Delete
                     System.IO.File.Delete(dto.localFilePath)
-                    Dim directorPath As String = System.IO.Path.GetDirectoryName(dto.localFilePath)
-                    If System.IO.Directory.GetFiles(directorPath).Count = 0 AndAlso System.IO.Directory.GetDirectories(directorPath).Count = 0 Then
-                        System.IO.Directory.Delete(directorPath)
+                    Dim directoryPath As String = System.IO.Path.GetDirectoryName(dto.localFilePath)
+                    If System.IO.Directory.GetFiles(directoryPath).Count = 0 AndAlso System.IO.Directory.GetDirectories(directoryPath).Count = 0 Then
+                        System.IO.Directory.Delete(directoryPath)
                     End If
                     dto.result = True
                 Case ExecuteType.Replace

@@ -9,9 +9,9 @@ Public Class DownloadLogic
 
     Public ReadOnly Property CheckList As List(Of DownloadFileCheckResultDto)
 
-    Public Sub New(authKey As String, TopPath As String, originalFilePathDto As OriginalPathListDto, ignorePathList As List(Of String), localPathList As List(Of LocalPathDto))
+    Public Sub New(authKey As String, topPath As String, originalFilePathDto As OriginalPathListDto, ignorePathList As List(Of String), localPathList As List(Of LocalPathDto))
         Me.AuthKey = authKey
-        topDirPath = TopPath
+        topDirPath = topPath
         Me.originalFilePathDto = originalFilePathDto
         Me.ignorePathList = ignorePathList
         Me.localPathList = localPathList
@@ -25,8 +25,8 @@ Public Class DownloadLogic
     End Function
 
     Public Function ExistsDownloadFile() As Boolean
-        Dim resultList As Integer = CheckList.FindAll(Function(r) r.result = True).Count
-        If CheckList.Count = resultList Then
+        Dim resultCount As Integer = CheckList.FindAll(Function(r) r.result = True).Count
+        If CheckList.Count = resultCount Then
             Return False
         End If
 

@@ -8,8 +8,8 @@ Public Class IgnorePathListLogic
     End Sub
 
     Public Function Execute() As Boolean
-        Dim apiConfig As New WebRequestIgnorePathListLogic(AuthKey)
-        Dim res As String = apiConfig.Main()
+        Dim apiIgnorePathList As New WebRequestIgnorePathListLogic(AuthKey)
+        Dim res As String = apiIgnorePathList.Main()
 
         Dim jsonDeserializer As New JsonDeserializeIgnorePathList(res)
         Dim lstIgnorePaths As List(Of String) = jsonDeserializer.Main()

@@ -8,8 +8,8 @@ Public Class OriginalPathListLogic
     End Sub
 
     Public Function Execute() As Boolean
-        Dim apiConfig As New WebRequestOriginalPathListLogic(AuthKey)
-        Dim res As String = apiConfig.Main()
+        Dim apiOriginalPathList As New WebRequestOriginalPathListLogic(AuthKey)
+        Dim res As String = apiOriginalPathList.Main()
 
         Dim jsonDeserializer As New JsonDeserializeOriginalPathList(res)
         Dim pathListDto As OriginalPathListDto = jsonDeserializer.Main()

@@ -8,8 +8,8 @@ Public Class RunElevatedLogic
     End Sub
 
     Public Function Execute() As Boolean
-        Dim apiRunValid As New WebRequestRunElevatedLogic(AuthKey)
-        Dim res As String = apiRunValid.Main()
+        Dim apiRunElevated As New WebRequestRunElevatedLogic(AuthKey)
+        Dim res As String = apiRunElevated.Main()
 
         Dim result As Boolean = res.ToUpper = "TRUE"
 

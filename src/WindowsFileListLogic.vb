@@ -1,10 +1,10 @@
 Imports DraraVelLibrary.Dbo.Models
 
 Public Class WindowsFileListLogic
-    Private ReadOnly topFolerPath As String
+    Private ReadOnly topFolderPath As String
 
     Public Sub New(ByVal path As String)
-        Me.topFolerPath = path
+        Me.topFolderPath = path
     End Sub
 
     Public ReadOnly Property LocalPathList As List(Of LocalPathDto)
@@ -16,12 +16,12 @@ Public Class WindowsFileListLogic
     ''' </summary>
     Public Function Execute() As Boolean
         Dim result As New List(Of LocalPathDto)()
-        Dim files As String
+        Dim filePath As String
 
-        For Each files In System.IO.Directory.GetFiles(topFolerPath, "*", System.IO.SearchOption.AllDirectories)
+        For Each filePath In System.IO.Directory.GetFiles(topFolderPath, "*", System.IO.SearchOption.AllDirectories)
             Dim model As New LocalPathDto With {
-                .path = files,
-                .hash = CreateHash(files)
+                .path = filePath,
+                .hash = CreateHash(filePath)
             }
             result.Add(model)
         Next
