@@ -1,8 +1,8 @@
 Public Class DownloadFileCheckLogic
     Private ReadOnly topDirPath As String
     Private originalFilePathDto As OriginalPathListDto
-    Private ignorePathList As New List(Of String)
-    Private localPathList As New List(Of LocalPathDto)
+    Private ignorePathList As List(Of String)
+    Private localPathList As List(Of LocalPathDto)
 
     Public Sub New(topPath As String, originalFilePathDto As OriginalPathListDto, ignorePathList As List(Of String), localPathList As List(Of LocalPathDto))
         topDirPath = topPath

@@ -1,6 +1,6 @@
 Public Class DownloadFileLogic
     Private ReadOnly appKey As String
-    Private ReadOnly checkList As New List(Of DownloadFileCheckResultDto)
+    Private ReadOnly checkList As List(Of DownloadFileCheckResultDto)
 
     Public Sub New(appKey As String, checkList As List(Of DownloadFileCheckResultDto))
         Me.appKey = appKey

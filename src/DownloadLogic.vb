@@ -4,8 +4,8 @@ Public Class DownloadLogic
 
     Private ReadOnly topDirPath As String
     Private ReadOnly originalFilePathDto As OriginalPathListDto
-    Private ReadOnly ignorePathList As New List(Of String)
-    Private ReadOnly localPathList As New List(Of LocalPathDto)
+    Private ReadOnly ignorePathList As List(Of String)
+    Private ReadOnly localPathList As List(Of LocalPathDto)
 
     Public ReadOnly Property CheckList As List(Of DownloadFileCheckResultDto)
 

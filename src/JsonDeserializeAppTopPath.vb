@@ -6,8 +6,7 @@ Public Class JsonDeserializeAppTopPath
     End Sub
 
     Public Function Main() As String
-        Dim dto As New AppTopPathDto
-        dto = MyBase.Deserialize(Of AppTopPathDto)()
+        Dim dto As AppTopPathDto = MyBase.Deserialize(Of AppTopPathDto)()
 
         Return dto.topPath
     End Function

@@ -6,8 +6,7 @@ Public Class JsonDeserializeIgnorePathList
     End Sub
 
     Public Function Main() As List(Of String)
-        Dim dto As New IgnorePathListDto
-        dto = MyBase.Deserialize(Of IgnorePathListDto)()
+        Dim dto As IgnorePathListDto = MyBase.Deserialize(Of IgnorePathListDto)()
 
         Return dto.paths
     End Function

@@ -6,8 +6,7 @@ Public Class JsonDeserializeOriginalPathList
     End Sub
 
     Public Function Main() As OriginalPathListDto
-        Dim dto As New OriginalPathListDto
-        dto = MyBase.Deserialize(Of OriginalPathListDto)()
+        Dim dto As OriginalPathListDto = MyBase.Deserialize(Of OriginalPathListDto)()
 
         Return dto
     End Function
